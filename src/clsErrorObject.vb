@@ -1,0 +1,485 @@
+Option Strict Off
+Option Explicit On
+Imports VB = Microsoft.VisualBasic
+Imports Microsoft.VisualBasic.Compatibility
+Partial Public Class clsErrorObject
+    '=========================================================
+    ' CLASS:
+    '   clsErrorObject.cls
+    'PURPOSE:
+    ' Enterprise Class for Error Handling
+    '==========================================================
+
+    Public Sub Clear()
+
+		On Error Resume Next
+
+		If mFunctionNumber Then
+			'   deactivate error checking in called environment
+		End If
+
+        mNumber = 0
+        ' reset values
+        Description = ""
+        UserDescription = ""
+        HelpContext = 0
+        HelpFile = ""
+
+        mLastDLLError = 0
+
+
+        mSource = ""
+
+        ModuleName = ""
+        SubName = ""
+
+        Severity = eSeverityTypes.iSeverityError
+
+        EventCode = ""
+        AddlText = ""
+        EventData = 0
+        EventDate = System.DateTime.FromOADate(0)
+        EventTime = System.DateTime.FromOADate(0)
+        UserComment = ""
+        iSeqNumber = IIf(iSeqNumber = 0, 1, 0)
+        colErrorHistory = New Collection
+    End Sub
+
+    '=================================================================================
+    '  FUNCTION NAME: FunctionNumber_PROPERTY GET
+    '
+    '  DESCRIPTION: retrieves the current function number
+    '
+    '  PARAMETERS: N/A
+    '
+    '  RETURNS:
+    '==================================================================================
+    Public Property FunctionNumber() As Short
+        Get
+            FunctionNumber = mFunctionNumber
+        End Get
+        Set(ByVal Value As Short)
+            mFunctionNumber = Value
+        End Set
+    End Property
+
+	' namespace accessors
+	Public Property LogMethod() As LogMethods
+		Get
+			LogMethod = AuditLog.LogMethod
+		End Get
+		Set(ByVal Value As clsErrorObject.LogMethods)
+            AuditLog.LogMethod = Value
+        End Set
+	End Property
+
+    Public ReadOnly Property Properties() As DataTransferInterface.clsProperties
+        Get
+            Properties = mProperties
+        End Get
+    End Property
+
+    '=================================================================================
+    '  FUNCTION NAME: isReady_PROPERTY GET
+    '
+    '  DESCRIPTION: retrieves the current ready state
+    '
+    '  PARAMETERS: N/A
+    '
+    '  RETURNS:
+    '==================================================================================
+    Public ReadOnly Property Ready() As Boolean
+        Get
+            Ready = gbInitialized
+        End Get
+    End Property
+
+    Public Property FileSection() As String
+        Get
+            FileSection = mFileSection
+        End Get
+        Set(ByVal Value As String)
+            mFileSection = Value
+        End Set
+    End Property
+
+    '=================================================================================
+    '  FUNCTION NAME: ErrorNum_PROPERTY GET
+    '
+    '  DESCRIPTION: retrieves and sets the error number
+    '
+    '  PARAMETERS: N/A
+    '
+    '  RETURNS: mnumber - error number
+    '==================================================================================
+    Public Property Number() As Integer
+        Get
+            Number = mNumber
+        End Get
+        Set(ByVal Value As Integer)
+            Dim tsError As String
+            Dim liSeparatorLoc As Integer
+            Dim tsEventCode As String
+            Dim tiAction As Short
+            Dim tsFuncOverride As String
+            Dim vbuiltin As Boolean
+            Dim loop_index As Integer
+            Dim eh As clsErrorHistory
+
+            On Error Resume Next
+
+
+            'Parsing change: this line of code was added to make the abs function work in the VB code testing
+            loop_index = Value - &H80040200
+
+            If loop_index > 0 And loop_index < &HFFFF Then
+                vbuiltin = True
+            Else
+                vbuiltin = False
+                loop_index = Value
+            End If
+
+            mNumber = loop_index
+            EventCode = CStr(loop_index)
+
+            tiAction = -1
+
+            If Not vbuiltin Then
+                tsError = GetIniString("visualbasic", CStr(mNumber), "ErrList.txt")
+                tsFuncOverride = GetIniString("FunctionOverride", "Number", "ErrList.txt")
+                tiAction = IIf(tsFuncOverride = "ERROR", -1, Val(tsFuncOverride))
+            Else
+
+                If mFileSection <> "" And mAppErrorFile <> "" Then
+                    tsError = GetIniString(mFileSection, CStr(mNumber), mAppErrorFile)
+                    tsFuncOverride = GetIniString("FunctionOverride", "Number", mAppErrorFile)
+                    tiAction = IIf(tsFuncOverride = "ERROR", -1, Val(tsFuncOverride))
+                End If
+            End If
+
+            ' if Number is not a built-in error, then check here
+            If (tsError <> "ERROR") Then
+
+                ' new event codes
+                Severity = CShort(fieldx(tsError, 1, ","))
+                DetailLevel = fieldx(tsError, 2, ",")
+                Description = fieldx(tsError, 4, ",")
+                UserDescription = fieldx(tsError, 5, ",")
+
+                If UserDescription = "ERROR" Then
+                    UserDescription = Description
+                End If
+                tsEventCode = fieldx(tsError, 3, ",")
+
+                If (Len(tsEventCode) > 0) Then
+
+                    If (tsEventCode <> "ERROR") Then
+                        liSeparatorLoc = Shell(tsEventCode, AppWinStyle.MinimizedFocus, False)
+                    End If
+                End If
+            End If
+
+            bWasLogged = False
+
+            ' Add to history call stack
+            eh = New clsErrorHistory
+
+            With eh
+                .iSeverity = Severity
+
+                If vbuiltin Then
+                    .strDescription = GetErrorString(mNumber)
+                Else
+                    .strDescription = Description
+                End If
+                .strAddlText = AddlText
+                .strEventCode = EventCode
+                .iErrorID = iSeqNumber
+            End With
+
+            colErrorHistory.Add(eh)
+
+            eh = Nothing
+
+        End Set
+    End Property
+
+    '=================================================================================
+    '  FUNCTION NAME: warn_PROPERTY GET/SET
+    '
+    '  DESCRIPTION: sets/gets the warning level
+    '
+    '  PARAMETERS:
+    '
+    '  RETURNS: mwarning level
+    '==================================================================================
+    Public Property WarningLevel() As Short
+        Get
+            WarningLevel = mWarningLevel
+        End Get
+        Set(ByVal Value As Short)
+            mWarningLevel = Value
+        End Set
+    End Property
+
+    '=================================================================================
+    '  FUNCTION NAME: lastdllerror_PROPERTY GET/SET
+    '
+    '  DESCRIPTION: sets/gets the lastdllerror
+    '
+    '
+    '  RETURNS: LastDLLError - Code of most recent DLL error
+    '==================================================================================
+    Public Property LastDLLError() As Integer
+        Get
+            LastDLLError = mLastDLLError
+        End Get
+        Set(ByVal Value As Integer)
+            mLastDLLError = Value
+            bWasLogged = False
+        End Set
+    End Property
+
+    Public Property AppErrorFile() As String
+        Get
+            AppErrorFile = mAppErrorFile
+        End Get
+        Set(ByVal Value As String)
+            mAppErrorFile = Value
+        End Set
+    End Property
+
+    '*********************************************************************************
+    ' Description:  Pass it a comma delimeted string
+    '                     population
+    ' Returns    :  delimited field
+    '*********************************************************************************
+    Private Function fieldx(ByVal ts As String, ByRef field_no As Short, ByRef delimeter As String) As String
+
+
+        Dim li_start As Short
+        Dim li_foundat As Short
+        Dim count As Short
+
+        On Error Resume Next
+
+
+        Dim tempString As String
+
+        ' if this is the FIRST field, then just do the simple thing
+        If (field_no = 1) Then
+
+            li_foundat = InStr(ts, delimeter)
+
+            'if no delimters then simply return the string
+            If li_foundat Then
+                tempString = Trim(Mid(ts, 1, li_foundat - 1))
+            Else
+                tempString = ts
+            End If
+
+        Else
+
+            ' else, if it is any other field other than the first, then...
+            li_start = 1
+            count = 1
+
+            Do
+                li_foundat = InStr(CInt(li_start), ts, delimeter)
+
+                If Not (li_foundat = 0) Then
+                    count = count + 1
+                    li_start = li_foundat + 1
+                End If
+            Loop Until (count = field_no) Or (li_foundat = 0)
+
+            If (li_foundat = 0) Then
+                tempString = "ERROR"
+            Else
+
+                li_foundat = InStr(CInt(li_start), ts, delimeter)
+
+                ' check for the index at the end of the comma delimeted string
+                If (li_foundat = 0) Then
+                    tempString = Trim(Mid(ts, CInt(li_start)))
+                Else
+                    tempString = Trim(Mid(ts, CInt(li_start), CInt(li_foundat - li_start)))
+                End If
+            End If
+        End If
+
+        'to ensure that we do NOT get the caller using an unitialized variable ie. compiler error
+        fieldx = tempString
+
+	End Function
+
+    '***********************************************************************************
+    ' Description: Reads a value from the specified .ini file.
+    '***********************************************************************************
+    Private Function GetIniString(ByVal Section As String, ByVal Item As String, ByVal inifile As String) As String
+        Dim rtnvalue As String
+        Dim aString As String
+        Dim numread As Integer
+
+
+        On Error Resume Next
+
+
+        rtnvalue = Space(256)
+        aString = "ERROR"
+
+        numread = GetPrivateProfileString(Section, Item, aString, rtnvalue, 256, inifile)
+        rtnvalue = Mid(rtnvalue, 1, numread)
+
+        If rtnvalue = "ERROR" Then
+            GetIniString = "ERROR"
+        End If
+
+        GetIniString = rtnvalue
+
+
+	End Function
+	
+    Public Function FieldCount(ByRef sList As String, ByRef delimeter As String) As Short
+
+
+        Dim li_count, li_found As Short
+
+
+        On Error Resume Next
+
+
+        li_count = 1
+        li_found = 1
+        li_found = InStr(CInt(li_found), sList, delimeter)
+
+        While (li_found > 0)
+            li_count = li_count + 1
+            li_found = InStr(li_found + 1, sList, delimeter)
+        End While
+        FieldCount = li_count
+
+
+	End Function
+	
+    Public Function LogError() As Integer
+        Dim vData As Object
+        Dim lResult As Integer
+
+
+        On Error Resume Next
+
+
+        lResult = DataTransferInterfaceclsPBH_definst.PropBagToVariant(vData, Properties)
+
+
+        AuditLog.Loggit(vData)
+        bWasLogged = True
+
+
+    End Function
+	
+    Public Function MsgBox_Renamed() As Integer
+
+        On Error GoTo CleanupError
+
+
+        If Not (DetailLevel < WarningLevel) Then
+
+            dlgMessageBox = New frmMsgBox
+            Dim iResult As Integer
+            iResult = CType(dlgMessageBox, frmMsgBox).ShowMsgBox(Me)
+
+        End If
+
+
+DoCleanSlate:
+
+        On Error Resume Next
+
+
+        dlgMessageBox.Close()
+        dlgMessageBox = Nothing
+
+        Exit Function
+
+CleanupError:
+
+        MsgBox_Renamed = Err.Number
+
+        Resume DoCleanSlate
+    End Function
+
+    Public Sub New()
+        Class_Initialize_Renamed()
+    End Sub
+
+    '=================================================================================
+
+    Private Sub Class_Terminate_Renamed()
+        On Error Resume Next
+
+
+        'UPGRADE_NOTE: Object AuditLog may not be destroyed until it is garbage collected.
+        AuditLog = Nothing
+
+        Dim Item
+
+
+        For Each Item In colErrorHistory
+            'UPGRADE_NOTE: Object Item may not be destroyed until it is garbage collected.
+            Item = Nothing
+        Next Item
+
+        'UPGRADE_NOTE: Object colErrorHistory may not be destroyed until it is garbage collected.
+        colErrorHistory = Nothing
+        gString = Nothing
+    End Sub
+
+    Public Enum LogMethods
+        tofile = 0
+        toDatabase = 1
+        ToEmail = 2
+    End Enum
+
+    Public Enum eSeverityTypes
+        iSeverityError = 0
+        iSeverityWarning = 1
+        iSeverityInformation = 2
+    End Enum
+	
+	
+    Private mProperties As DataTransferInterface.clsProperties
+    Private mNumber As Integer
+    Private mFunctionNumber As Short
+    Private mLastDLLError As Integer
+    Private mSource As String
+    Private mWarningLevel As Short
+	Private dlgMessageBox As System.Windows.Forms.Form
+    Private mAppErrorFile As String
+    Private mFileSection As String
+    Private mLogDate As Date
+	
+	Private iSeqNumber As Short
+	
+	Public colErrorHistory As Collection
+	
+	Public AuditLog As Object
+	
+	Public bWasLogged As Boolean
+	
+	Private Const fldSEVERITY As Short = 1
+	Private Const fldDESCRIPTION As Short = 4
+	Private Const fldFUNCTIONOVERRIDE As Short = 99
+	Private Const fldDETAILLEVEL As Short = 2
+	Private Const fldUSERDESCRIPTION As Short = 5
+	Private Const fldSCRIPT As Short = 3
+
+    Private m_bLoggerEnabled As Boolean
+
+    Private Declare Function GetPrivateProfileString Lib "kernel32.dll" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
+    Private Declare Function GetPrivateProfileInt Lib "kernel32" Alias "GetPrivateProfileIntA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal nDefault As Integer, ByVal lpFilename As String) As Integer
+
+    Const VIPER_EXE As String = "RPS"
+	
+End Class
