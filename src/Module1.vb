@@ -368,4 +368,14 @@ Module Module1
     Public gbInitialized As Boolean
     Public ghWndTop As Integer
     Public gString As NET_MultiString.clsMultiString
+
+    ' Returns the string table's text for the id.
+    Public Function GetMultiString(ByVal id As Integer) As String
+        GetMultiString = gString.GetString(id)
+    End Function
+
+    ' Keeps the form above all other windows, or lets it go back among them.
+    Public Sub SetWindowTopMost(ByVal frm As System.Windows.Forms.Form, ByVal bTopMost As Boolean)
+        SetWindowPos(frm.Handle.ToInt32, IIf(bTopMost, HWND_TOPMOST, HWND_NOTOPMOST), 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
+    End Sub
 End Module

@@ -1,7 +1,10 @@
 Option Strict Off
 Option Explicit On
 
-Friend Class clsErrorHistory
+''' <summary>
+''' Holds the fields of one past error, all public and set by callers.
+''' </summary>
+Partial Friend Class clsErrorHistory
 	
 	Public iSeverity As Short
 	Public strEventCode As String

@@ -2,6 +2,20 @@ Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.Compatibility
+''' <summary>
+''' SUCCESS and SEVERITY_CRITICAL share the value 0, so a bare code cannot tell them apart.
+''' </summary>
+Module eoConst
+
+	
+	' Standard severity codes.
+	Public Const SEVERITY_CRITICAL As Short = 0
+	Public Const SEVERITY_EXCLAIMATION As Short = 1
+	Public Const SEVERITY_INFORMATION As Short = 2
+	Public Const SUCCESS As Short = 0
+
+End Module
+
 Partial Public Class clsErrorObject
     '=========================================================
     ' CLASS:
@@ -63,7 +77,11 @@ Partial Public Class clsErrorObject
         End Set
     End Property
 
+#Region "Property LogMethod"
 	' namespace accessors
+    ''' <summary>
+    ''' Late-bound through AuditLog. If AuditLog is Nothing, both get and set throw.
+    ''' </summary>
 	Public Property LogMethod() As LogMethods
 		Get
 			LogMethod = AuditLog.LogMethod
@@ -73,11 +91,146 @@ Partial Public Class clsErrorObject
         End Set
 	End Property
 
+#End Region
+
+#Region "Begin Properties Collection Code"
+
     Public ReadOnly Property Properties() As DataTransferInterface.clsProperties
         Get
             Properties = mProperties
         End Get
     End Property
+
+    '=================================================================================
+    '  The error's fields, kept in mProperties so that LogError hands them on
+    '==================================================================================
+    Public Property Description() As String
+        Get
+            Description = mProperties.Item("Description")
+        End Get
+        Set(ByVal Value As String)
+            mProperties.Item("Description") = Value
+        End Set
+    End Property
+
+    Public Property UserDescription() As String
+        Get
+            UserDescription = mProperties.Item("UserDescription")
+        End Get
+        Set(ByVal Value As String)
+            mProperties.Item("UserDescription") = Value
+        End Set
+    End Property
+
+    Public Property HelpContext() As Integer
+        Get
+            HelpContext = mProperties.Item("HelpContext")
+        End Get
+        Set(ByVal Value As Integer)
+            mProperties.Item("HelpContext") = Value
+        End Set
+    End Property
+
+    Public Property HelpFile() As String
+        Get
+            HelpFile = mProperties.Item("HelpFile")
+        End Get
+        Set(ByVal Value As String)
+            mProperties.Item("HelpFile") = Value
+        End Set
+    End Property
+
+    Public Property ModuleName() As String
+        Get
+            ModuleName = mProperties.Item("ModuleName")
+        End Get
+        Set(ByVal Value As String)
+            mProperties.Item("ModuleName") = Value
+        End Set
+    End Property
+
+    Public Property SubName() As String
+        Get
+            SubName = mProperties.Item("SubName")
+        End Get
+        Set(ByVal Value As String)
+            mProperties.Item("SubName") = Value
+        End Set
+    End Property
+
+    Public Property Severity() As Short
+        Get
+            Severity = mProperties.Item("Severity")
+        End Get
+        Set(ByVal Value As Short)
+            mProperties.Item("Severity") = Value
+        End Set
+    End Property
+
+    Public Property DetailLevel() As Short
+        Get
+            DetailLevel = mProperties.Item("DetailLevel")
+        End Get
+        Set(ByVal Value As Short)
+            mProperties.Item("DetailLevel") = Value
+        End Set
+    End Property
+
+    Public Property EventCode() As String
+        Get
+            EventCode = mProperties.Item("EventCode")
+        End Get
+        Set(ByVal Value As String)
+            mProperties.Item("EventCode") = Value
+        End Set
+    End Property
+
+    Public Property AddlText() As String
+        Get
+            AddlText = mProperties.Item("AddlText")
+        End Get
+        Set(ByVal Value As String)
+            mProperties.Item("AddlText") = Value
+        End Set
+    End Property
+
+    Public Property EventData() As Integer
+        Get
+            EventData = mProperties.Item("EventData")
+        End Get
+        Set(ByVal Value As Integer)
+            mProperties.Item("EventData") = Value
+        End Set
+    End Property
+
+    Public Property EventDate() As Date
+        Get
+            EventDate = mProperties.Item("EventDate")
+        End Get
+        Set(ByVal Value As Date)
+            mProperties.Item("EventDate") = Value
+        End Set
+    End Property
+
+    Public Property EventTime() As Date
+        Get
+            EventTime = mProperties.Item("EventTime")
+        End Get
+        Set(ByVal Value As Date)
+            mProperties.Item("EventTime") = Value
+        End Set
+    End Property
+
+    Public Property UserComment() As String
+        Get
+            UserComment = mProperties.Item("UserComment")
+        End Get
+        Set(ByVal Value As String)
+            mProperties.Item("UserComment") = Value
+        End Set
+    End Property
+
+#End Region
 
     '=================================================================================
     '  FUNCTION NAME: isReady_PROPERTY GET
@@ -236,6 +389,7 @@ Partial Public Class clsErrorObject
         End Get
         Set(ByVal Value As Integer)
             mLastDLLError = Value
+            ' A new DLL error clears bWasLogged, so it counts as not yet logged.
             bWasLogged = False
         End Set
     End Property
@@ -340,6 +494,22 @@ Partial Public Class clsErrorObject
 
 	End Function
 	
+    '***********************************************************************************
+    ' Description: The text for an application error number: its description in the
+    '              application error file, else Visual Basic's own message.
+    '***********************************************************************************
+    Private Function GetErrorString(ByVal lNumber As Integer) As String
+        Dim tsError As String
+
+        tsError = GetIniString(mFileSection, CStr(lNumber), mAppErrorFile)
+
+        If tsError <> "ERROR" Then
+            GetErrorString = fieldx(tsError, fldDESCRIPTION, ",")
+        Else
+            GetErrorString = ErrorToString(lNumber)
+        End If
+    End Function
+
     Public Function FieldCount(ByRef sList As String, ByRef delimeter As String) As Short
 
 
@@ -411,10 +581,24 @@ CleanupError:
     End Function
 
     Public Sub New()
+        MyBase.New()
+        ' Setup lives in Class_Initialize_Renamed, which runs on every construction.
         Class_Initialize_Renamed()
     End Sub
 
     '=================================================================================
+
+    Private Sub Class_Initialize_Renamed()
+        mProperties = New DataTransferInterface.clsProperties
+        AuditLog = New clsAuditLogStub
+        gString = New NET_MultiString.clsMultiString
+
+        ' Clear gives the fields their cleared values and creates colErrorHistory
+        Clear()
+        DetailLevel = 0
+
+        gbInitialized = True
+    End Sub
 
     Private Sub Class_Terminate_Renamed()
         On Error Resume Next
@@ -436,18 +620,25 @@ CleanupError:
         gString = Nothing
     End Sub
 
+    ''' <summary>
+    ''' These values are passed to AuditLog unchanged.
+    ''' </summary>
     Public Enum LogMethods
         tofile = 0
         toDatabase = 1
         ToEmail = 2
     End Enum
 
+    ''' <summary>
+    ''' These values match the eoConst severity codes 0 to 2.
+    ''' </summary>
     Public Enum eSeverityTypes
         iSeverityError = 0
         iSeverityWarning = 1
         iSeverityInformation = 2
     End Enum
 	
+	' Private variables
 	
     Private mProperties As DataTransferInterface.clsProperties
     Private mNumber As Integer
@@ -477,8 +668,17 @@ CleanupError:
 
     Private m_bLoggerEnabled As Boolean
 
+#Region "API Declaration"
+    ''' <summary>
+    ''' These are ANSI entry points. The returned string must be a buffer at least nSize long,
+    ''' because the API writes into it in place.
+    ''' </summary>
     Private Declare Function GetPrivateProfileString Lib "kernel32.dll" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
+    ''' <summary>
+    ''' Returns nDefault when the key or file is missing.
+    ''' </summary>
     Private Declare Function GetPrivateProfileInt Lib "kernel32" Alias "GetPrivateProfileIntA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal nDefault As Integer, ByVal lpFilename As String) As Integer
+#End Region
 
     Const VIPER_EXE As String = "RPS"
 	

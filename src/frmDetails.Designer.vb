@@ -1,4 +1,4 @@
-Partial Class frmDetails
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Friend Class frmDetails
 #Region "Windows Form Designer generated code "
     'Form overrides dispose to clean up the component list.
     Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)

@@ -3,7 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.Compatibility
 
-Friend Class frmDetails
+Partial Friend Class frmDetails
 	Inherits System.Windows.Forms.Form
 	'=========================================================
 	' FORM:
@@ -19,6 +19,8 @@ Friend Class frmDetails
             If m_InitializingDefInstance Then
                 m_vb6FormDefInstance = Me
             Else
+                ' Reflection can throw here, for example when there is no managed entry point. The
+                ' error is swallowed and no default is set.
                 Try
                     'For the start-up form, the first instance created is the default instance.
                     If System.Reflection.Assembly.GetExecutingAssembly.EntryPoint.DeclaringType Is Me.GetType Then
@@ -38,7 +40,9 @@ Friend Class frmDetails
 	Private Shared m_InitializingDefInstance As Boolean
 	Public Shared Property DefInstance() As frmDetails
 		Get
+			' A disposed default is replaced, so DefInstance never hands back a dead form.
 			If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
+				' This is set before New so the constructor records the new form as the default.
 				m_InitializingDefInstance = True
                 m_vb6FormDefInstance = New frmDetails
 				m_InitializingDefInstance = False
@@ -55,13 +59,19 @@ Friend Class frmDetails
 	' NOTE: this function shows the values, but does NOT directly return any user
 	' selected values to the calling app
 	'*****************************************************************************
+	''' <summary>
+	''' Nothing is assigned to the result, so it always returns 0.
+	''' </summary>
 	Public Function ShowDetails(ByRef vDetails As Object) As Integer
 		Dim vItem As Object
 
+		' Each item goes through CStr and is followed by a blank line. The text is added to what
+		' the box already holds.
 		For	Each vItem In vDetails
             txtDetails.Text = txtDetails.Text & vItem & vbCrLf & vbCrLf
 		Next vItem
 
+        ' The handle is stored before ShowDialog blocks.
         ghWndTop = Me.Handle.ToInt32
         Me.ShowDialog()
 
@@ -69,8 +79,9 @@ Friend Class frmDetails
 	End Function
 	
 	Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
-		
-		Me.Hide()
+		' Closing a modal form ends ShowDialog without disposing the form, so old details remain
+		' for later calls, and gives the forms that ShowDialog disabled back their input.
+		Me.Close()
 		
 	End Sub
 
@@ -98,6 +109,8 @@ Friend Class frmDetails
         cmdOk.Text = GetMultiString(101)
 
 
+        ' Centres the form on the primary screen. The twip round trip cancels out: a 1024 px
+        ' screen and a 504 px form give x = 260.
         Me.SetBounds((VB6.TwipsToPixelsX((VB6.PixelsToTwipsX(Screen.PrimaryScreen.Bounds.Width) - VB6.PixelsToTwipsX(Me.Width)) / 2)), (VB6.TwipsToPixelsY((VB6.PixelsToTwipsY(Screen.PrimaryScreen.Bounds.Height) - VB6.PixelsToTwipsY(Me.Height)) / 2)), 0, 0, BoundsSpecified.X Or BoundsSpecified.Y)
 
     End Sub

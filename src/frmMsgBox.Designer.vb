@@ -12,6 +12,7 @@ Partial Friend Class frmMsgBox
 	Public WithEvents imgErrorType As System.Windows.Forms.PictureBox
 	Public WithEvents Label1 As System.Windows.Forms.Label
 
+	'Form overrides dispose to clean up the component list.
 	Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
 		If Disposing Then
 			If Not components Is Nothing Then
@@ -20,7 +21,10 @@ Partial Friend Class frmMsgBox
 		End If
 		MyBase.Dispose(Disposing)
 	End Sub
-
+	'Required by the Windows Form Designer
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.
+	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 		Me.components = New System.ComponentModel.Container
 		Dim resources As System.ComponentModel.ComponentResourceManager

@@ -10,6 +10,10 @@ Partial Friend Class frmMsgBox
 	Inherits System.Windows.Forms.Form
 
 	Private Shared m_vb6FormDefInstance As frmMsgBox
+	''' <summary>
+	''' Set only while DefInstance builds a form, so the constructor registers that form as the
+	''' default instance.
+	''' </summary>
 	Private Shared m_InitializingDefInstance As Boolean
 	Private errTemp As clsErrorObject
 
@@ -19,6 +23,8 @@ Partial Friend Class frmMsgBox
 			If m_InitializingDefInstance Then
 				m_vb6FormDefInstance = Me
 			Else
+				' EntryPoint is Nothing when the executing assembly has no entry point; the
+				' resulting exception is swallowed and no default instance is set.
 				Try
 					'For the start-up form, the first instance created is the default instance.
 					If System.Reflection.Assembly.GetExecutingAssembly.EntryPoint.DeclaringType Is Me.GetType Then
@@ -28,11 +34,13 @@ Partial Friend Class frmMsgBox
 				End Try
 			End If
 		End If
+		'This call is required by the Windows Form Designer.
 		InitializeComponent()
 	End Sub
 
 	Public Shared Property DefInstance() As frmMsgBox
 		Get
+			' A closed form is disposed and cannot be shown again, so a fresh one replaces it.
 			If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
 				' While this flag is set, the constructor records the new form as the default
 				' instance.
@@ -157,6 +165,8 @@ Partial Friend Class frmMsgBox
 
         ' The timer must stop before hiding, or the next tick would bring the hidden dialog's
         ' handle forward again.
+        ' Stop the timer first so a hidden form no longer pulls itself to the foreground; Hide
+        ' keeps the instance for reuse.
         Timer1.Enabled = False
         Me.Hide()
 
@@ -169,20 +179,22 @@ Partial Friend Class frmMsgBox
     End Sub
 
     Private Sub frmMsgBox_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-
+        ' Set the fomt from defult to Arial Unicode MS
         Dim cFont As RPSFont.clsFont
         cFont = New RPSFont.clsFont
         Call cFont.SetFont(Controls)
 
 
+        ' Timer1_Tick foregrounds the window in ghWndTop, so it must hold this form's handle.
         ghWndTop = Me.Handle.ToInt32()
 
-        Me.Text = GetMultiString(1860)
-        Me.cmdDetails.Text = GetMultiString(1861)
-        Me.cmdComments.Text = GetMultiString(1862)
-        Me.cmdOk.Text = GetMultiString(101)
+        ' Set Text Box Property
+        Me.Text = GetMultiString(1860) ' Error
+        Me.cmdDetails.Text = GetMultiString(1861) ' Details
+        Me.cmdComments.Text = GetMultiString(1862) ' Comments
+        Me.cmdOk.Text = GetMultiString(101) ' Ok
 
-
+        ' This code centers the form.
         ' This centres the window on the primary screen. For example, a 1920-pixel screen and a
         ' 425-pixel form give a left edge near (1920 - 425) / 2 = 747. The zero size is ignored
         ' because only Location is specified.
@@ -197,7 +209,8 @@ Partial Friend Class frmMsgBox
     End Sub
 
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
-
+        'Use this API to periodically check for the foreground window, and
+        'set it to the top window if it was not already.
         ' Each tick pulls the window recorded in ghWndTop back to the foreground.
         SetForegroundWindow(ghWndTop)
 
