@@ -165,10 +165,11 @@ Partial Friend Class frmMsgBox
 
         ' The timer must stop before hiding, or the next tick would bring the hidden dialog's
         ' handle forward again.
-        ' Stop the timer first so a hidden form no longer pulls itself to the foreground; Hide
-        ' keeps the instance for reuse.
+        ' Stop the timer first so a hidden form no longer pulls itself to the foreground. Closing
+        ' a modal form keeps the instance, and gives the forms that ShowDialog disabled back
+        ' their input.
         Timer1.Enabled = False
-        Me.Hide()
+        Me.Close()
 
     End Sub
 

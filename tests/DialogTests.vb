@@ -54,6 +54,8 @@ Public Class DialogTests
     Public Sub MessageShowsTheLastErrorWithItsTextAndOkClosesIt()
         Dim strMessage As String = Nothing
         Dim strCaption As String = Nothing
+        Dim frmCaller As New Form
+        frmCaller.Show()
 
         ShowAndDrive(TwoErrors(),
                      Sub()
@@ -65,6 +67,8 @@ Public Class DialogTests
         Assert.Equal("13:   Type mismatch" & vbCrLf & vbCrLf & "saving order 1042", strMessage)
         Assert.Equal("Error", strCaption)
         Assert.Null(FindForm("frmMsgBox"))
+        Assert.True(frmCaller.Enabled)
+        frmCaller.Close()
     End Sub
 
     <Fact>
