@@ -210,7 +210,7 @@ Module Module1
     ''' </summary>
     Public Declare Function WindowFromPoint Lib "user32" (ByVal x As Integer, ByVal y As Integer) As Integer
 
-    Public Declare Function da Lib "user32" Alias "DrawAnimatedRects" (ByVal hWnd As Integer, ByVal idAni As Integer, ByRef lprcFrom As SMALLRECT, ByRef lprcTo As SMALLRECT) As Integer
+    Public Declare Function da Lib "user32" Alias "DrawAnimatedRects" (ByVal hWnd As Integer, ByVal idAni As Integer, ByRef lprcFrom As RECT, ByRef lprcTo As RECT) As Integer
 
 
     ''' <summary>

@@ -270,7 +270,7 @@ Partial Public Class clsErrorObject
             Number = mNumber
         End Get
         Set(ByVal Value As Integer)
-            Dim tsError As String
+            Dim tsError As String = "ERROR"
             Dim liSeparatorLoc As Integer
             Dim tsEventCode As String
             Dim tiAction As Short
@@ -499,9 +499,11 @@ Partial Public Class clsErrorObject
     '              application error file, else Visual Basic's own message.
     '***********************************************************************************
     Private Function GetErrorString(ByVal lNumber As Integer) As String
-        Dim tsError As String
+        Dim tsError As String = "ERROR"
 
-        tsError = GetIniString(mFileSection, CStr(lNumber), mAppErrorFile)
+        If mFileSection <> "" And mAppErrorFile <> "" Then
+            tsError = GetIniString(mFileSection, CStr(lNumber), mAppErrorFile)
+        End If
 
         If tsError <> "ERROR" Then
             GetErrorString = fieldx(tsError, fldDESCRIPTION, ",")
@@ -544,7 +546,8 @@ Partial Public Class clsErrorObject
 
 
         AuditLog.Loggit(vData)
-        bWasLogged = True
+        LogError = IIf(Err.Number <> 0, Err.Number, lResult)
+        bWasLogged = (LogError = 0)
 
 
     End Function
