@@ -163,11 +163,9 @@ Partial Friend Class frmMsgBox
 
     Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
 
-        ' The timer must stop before hiding, or the next tick would bring the hidden dialog's
-        ' handle forward again.
-        ' Stop the timer first so a hidden form no longer pulls itself to the foreground. Closing
-        ' a modal form keeps the instance, and gives the forms that ShowDialog disabled back
-        ' their input.
+        ' The timer must stop before closing, or the next tick would bring the closed dialog's
+        ' handle forward again. Closing a modal form keeps the instance, and gives the forms
+        ' that ShowDialog disabled back their input.
         Timer1.Enabled = False
         Me.Close()
 
