@@ -314,15 +314,15 @@ Partial Public Class clsErrorObject
             If (tsError <> "ERROR") Then
 
                 ' new event codes
-                Severity = CShort(fieldx(tsError, 1, ","))
-                DetailLevel = fieldx(tsError, 2, ",")
-                Description = fieldx(tsError, 4, ",")
-                UserDescription = fieldx(tsError, 5, ",")
+                Severity = CShort(fieldx(tsError, fldSEVERITY, ","))
+                DetailLevel = fieldx(tsError, fldDETAILLEVEL, ",")
+                Description = fieldx(tsError, fldDESCRIPTION, ",")
+                UserDescription = fieldx(tsError, fldUSERDESCRIPTION, ",")
 
                 If UserDescription = "ERROR" Then
                     UserDescription = Description
                 End If
-                tsEventCode = fieldx(tsError, 3, ",")
+                tsEventCode = fieldx(tsError, fldSCRIPT, ",")
 
                 If (Len(tsEventCode) > 0) Then
 
