@@ -271,33 +271,33 @@ Partial Public Class clsErrorObject
         End Get
         Set(ByVal Value As Integer)
             Dim tsError As String = "ERROR"
-            Dim liSeparatorLoc As Integer
+            Dim liTaskID As Integer
             Dim tsEventCode As String
             Dim tiAction As Short
             Dim tsFuncOverride As String
-            Dim vbuiltin As Boolean
-            Dim loop_index As Integer
+            Dim bAppError As Boolean
+            Dim liNumber As Integer
             Dim eh As clsErrorHistory
 
             On Error Resume Next
 
 
             'Parsing change: this line of code was added to make the abs function work in the VB code testing
-            loop_index = Value - &H80040200
+            liNumber = Value - &H80040200
 
-            If loop_index > 0 And loop_index < &HFFFF Then
-                vbuiltin = True
+            If liNumber > 0 And liNumber < &HFFFF Then
+                bAppError = True
             Else
-                vbuiltin = False
-                loop_index = Value
+                bAppError = False
+                liNumber = Value
             End If
 
-            mNumber = loop_index
-            EventCode = CStr(loop_index)
+            mNumber = liNumber
+            EventCode = CStr(liNumber)
 
             tiAction = -1
 
-            If Not vbuiltin Then
+            If Not bAppError Then
                 tsError = GetIniString("visualbasic", CStr(mNumber), "ErrList.txt")
                 tsFuncOverride = GetIniString("FunctionOverride", "Number", "ErrList.txt")
                 tiAction = IIf(tsFuncOverride = "ERROR", -1, Val(tsFuncOverride))
@@ -327,7 +327,7 @@ Partial Public Class clsErrorObject
                 If (Len(tsEventCode) > 0) Then
 
                     If (tsEventCode <> "ERROR") Then
-                        liSeparatorLoc = Shell(tsEventCode, AppWinStyle.MinimizedFocus, False)
+                        liTaskID = Shell(tsEventCode, AppWinStyle.MinimizedFocus, False)
                     End If
                 End If
             End If
@@ -340,7 +340,7 @@ Partial Public Class clsErrorObject
             With eh
                 .iSeverity = Severity
 
-                If vbuiltin Then
+                If bAppError Then
                     .strDescription = GetErrorString(mNumber)
                 Else
                     .strDescription = Description
