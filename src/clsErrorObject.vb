@@ -439,7 +439,7 @@ Partial Public Class clsErrorObject
             count = 1
 
             Do
-                li_foundat = InStr(CInt(li_start), ts, delimeter)
+                li_foundat = InStr(li_start, ts, delimeter)
 
                 If Not (li_foundat = 0) Then
                     count = count + 1
@@ -451,13 +451,13 @@ Partial Public Class clsErrorObject
                 tempString = "ERROR"
             Else
 
-                li_foundat = InStr(CInt(li_start), ts, delimeter)
+                li_foundat = InStr(li_start, ts, delimeter)
 
                 ' check for the index at the end of the comma delimeted string
                 If (li_foundat = 0) Then
-                    tempString = Trim(Mid(ts, CInt(li_start)))
+                    tempString = Trim(Mid(ts, li_start))
                 Else
-                    tempString = Trim(Mid(ts, CInt(li_start), CInt(li_foundat - li_start)))
+                    tempString = Trim(Mid(ts, li_start, li_foundat - li_start))
                 End If
             End If
         End If
@@ -472,7 +472,6 @@ Partial Public Class clsErrorObject
     '***********************************************************************************
     Private Function GetIniString(ByVal Section As String, ByVal Item As String, ByVal inifile As String) As String
         Dim rtnvalue As String
-        Dim aString As String
         Dim numread As Integer
 
 
@@ -480,9 +479,8 @@ Partial Public Class clsErrorObject
 
 
         rtnvalue = Space(256)
-        aString = "ERROR"
 
-        numread = GetPrivateProfileString(Section, Item, aString, rtnvalue, 256, inifile)
+        numread = GetPrivateProfileString(Section, Item, "ERROR", rtnvalue, 256, inifile)
         rtnvalue = Mid(rtnvalue, 1, numread)
 
         If rtnvalue = "ERROR" Then
@@ -523,7 +521,7 @@ Partial Public Class clsErrorObject
 
         li_count = 1
         li_found = 1
-        li_found = InStr(CInt(li_found), sList, delimeter)
+        li_found = InStr(li_found, sList, delimeter)
 
         While (li_found > 0)
             li_count = li_count + 1
@@ -560,8 +558,7 @@ Partial Public Class clsErrorObject
         If Not (DetailLevel < WarningLevel) Then
 
             dlgMessageBox = New frmMsgBox
-            Dim iResult As Integer
-            iResult = CType(dlgMessageBox, frmMsgBox).ShowMsgBox(Me)
+            dlgMessageBox.ShowMsgBox(Me)
 
         End If
 
@@ -649,7 +646,7 @@ CleanupError:
     Private mLastDLLError As Integer
     Private mSource As String
     Private mWarningLevel As Short
-	Private dlgMessageBox As System.Windows.Forms.Form
+	Private dlgMessageBox As frmMsgBox
     Private mAppErrorFile As String
     Private mFileSection As String
     Private mLogDate As Date

@@ -103,7 +103,7 @@ Partial Friend Class frmMsgBox
 
 	Private Sub cmdComments_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdComments.Click
 
-        Dim objTemp As System.Windows.Forms.Form
+        Dim objTemp As frmUserComments
         Dim iRetVal As Integer
         Dim strTemp As New VB6.FixedLengthString(256)
 
@@ -111,7 +111,7 @@ Partial Friend Class frmMsgBox
         On Error Resume Next
 
         objTemp = New frmUserComments
-        iRetVal = CType(objTemp, frmUserComments).GetUserComments(strTemp.Value)
+        iRetVal = objTemp.GetUserComments(strTemp.Value)
         ghWndTop = Me.Handle.ToInt32()
 
         ' The comment is only stored when the comments window returns 1. Any other result leaves
@@ -126,10 +126,8 @@ Partial Friend Class frmMsgBox
 
         Dim ErrorHistory As clsErrorHistory
         Dim iIndex As Short
-        Dim strTemp As String
         Dim objTemp As frmDetails
         Dim avDetails() As Object
-        Dim iRetVal As Integer
 
         On Error Resume Next
 
@@ -141,8 +139,7 @@ Partial Friend Class frmMsgBox
         ReDim avDetails(iIndex)
         For	Each ErrorHistory In errTemp.colErrorHistory
             With ErrorHistory
-                strTemp = .strEventCode & ":   " & .strDescription
-                avDetails(iIndex) = strTemp
+                avDetails(iIndex) = .strEventCode & ":   " & .strDescription
             End With
             iIndex = iIndex - 1
         Next ErrorHistory
@@ -150,7 +147,7 @@ Partial Friend Class frmMsgBox
         ErrorHistory = Nothing
 
         objTemp = New frmDetails
-        iRetVal = objTemp.ShowDetails(avDetails)
+        objTemp.ShowDetails(avDetails)
         objTemp.Close()
 
         'UPGRADE_NOTE: Object objTemp may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
